@@ -44,5 +44,14 @@ Partial Module AppHelpers
     ''' </summary>
     Private Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
     Private Declare Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
+    ''' <summary>
+    ''' Reads [Database] ConnectionString from config.ini beside the program. IniFilePath is not
+    ''' used: it is still unset while Connection's initializer calls this.
+    ''' </summary>
+    Private Function ReadConfigValue() As String
+        Dim buffer As String = Space(1024)
+        Dim count As Integer = GetPrivateProfileString("Database", "ConnectionString", "", buffer, buffer.Length, IO.Path.Combine(Application.StartupPath, "config.ini"))
+        Return buffer.Substring(0, count)
+    End Function
 End Module
 End Namespace
