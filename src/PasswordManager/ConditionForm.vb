@@ -15,6 +15,19 @@ Public Class ConditionForm
         ' The table name goes inside square brackets, so any "]" in it is doubled to keep the name
         ' from ending the bracketed identifier early.
         dt_lbx2 = dt.GetDataTable(String.Format("select  * from  [{0}]  ", Replace(brv, "]", "]]")), gg.mdf)
+        For Each column As DataColumn In dt_lbx2.Columns
+            lb_fields.Items.Add(column.ColumnName)
+        Next
+    End Sub
+
+    Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        Me.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Close()
     End Sub
 
     ''' <summary>
@@ -39,7 +52,7 @@ Public Class ConditionForm
         'ok=true时设置筛我条件
         Dim ok As Boolean = bjk(lb_fields.SelectedItem, lb_tj_tip.SelectedItem, cbxValue.Text.Trim)
         If ok = True Then
-            lb_bj.Items.Add(lbxTj1.SelectedItem)
+            lb_bj.Items.Add(lbxTj1.Items(lbxTj1.Items.Count - 1))
             lbxTj1.Items.Clear()
             lbxTj1.Tag = ""
             set_txt_selectStr()
@@ -138,6 +151,11 @@ Public Class ConditionForm
             Uc_date_select1.Visible = True
         End If
 
+    End Sub
+
+    '日期控件的确定把输入的日期作为条件值
+    Private Sub Uc_date_select1_ActionRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles Uc_date_select1.ActionRequested
+        If Not Uc_date_select1.AllowEdit Then cbxValue.Text = Uc_date_select1.TextBox1.Text
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
