@@ -26,10 +26,16 @@ Public Class ConditionFormTests
         form.bt_add.PerformClick()
     End Sub
 
+    Private Shared Sub DoubleClick(ByVal control As Control)
+        GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
+
     <Fact>
     Public Sub ConditionsAreJoinedAndKeptInTheCacheOnOK()
         Using form As ConditionForm = OpenDialog()
             Assert.Equal({"名称", "用户", "创建/日期"}, form.lb_fields.Items.Cast(Of String)())
+            ' A double-click on the field list before any field is picked.
+            DoubleClick(form.lb_fields)
             AddCondition(form, "名称", "等于", "邮箱")
             AddCondition(form, "用户", "包含", "li")
             Assert.Equal("名称='邮箱' and 用户 like '%li%'", form.txt_keywords.Text)
@@ -74,7 +80,7 @@ Public Class ConditionFormTests
             form.lb_fields.SelectedItem = "创建/日期"
             Assert.Equal("创建/日期", form.lb_fields.SelectedItem)
             form.lb_tj_tip.SelectedItem = "等于"
-            GetType(Control).GetMethod("OnDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form.lb_tj_tip, {EventArgs.Empty})
+            DoubleClick(form.lb_tj_tip)
             Assert.True(form.Uc_date_select1.Visible)
             form.Uc_date_select1.TextBox1.Text = "2024-01-02"
             form.Uc_date_select1.Button1.PerformClick()

@@ -43,7 +43,7 @@ Public Class ConditionForm
         lb_tj_tip.SelectedIndex = -1
         cbxValue.Visible = True
         Uc_date_select1.Visible = False
-        lbxTj1.Items.Add(lb_fields.SelectedItem)
+        If lb_fields.SelectedItem IsNot Nothing Then lbxTj1.Items.Add(lb_fields.SelectedItem)
         set_txt_selectStr()
         Keywords = txt_keywords.Text.Trim
     End Sub
@@ -155,7 +155,7 @@ Public Class ConditionForm
 
     '日期控件的确定把输入的日期作为条件值
     Private Sub Uc_date_select1_ActionRequested(ByVal sender As Object, ByVal e As System.EventArgs) Handles Uc_date_select1.ActionRequested
-        If Not Uc_date_select1.AllowEdit Then cbxValue.Text = Uc_date_select1.TextBox1.Text
+        If Not Uc_date_select1.AllowEdit Then cbxValue.Text = Uc_date_select1.Caption
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

@@ -62,7 +62,7 @@ Public Class MainForm
 	End Sub
 
 	Private Sub Button2_Click(ByVal sender as Object, ByVal e As System.EventArgs) Handles Button2.Click
-		Caption = ""
+		Caption = TextBox1.Text
 		' Button2 always leaves AllowEdit False.
 		AllowEdit = False
 		OnActionRequested(sender, e)
