@@ -10,7 +10,7 @@ Partial Module AppHelpers
     ''' Built when any module member is first used, so ReadConfigValue runs then; the connection is
     ''' created here but never opened.
     ''' </summary>
-    Public Connection As OleDbConnection = New OleDbConnection("" & CStr(ReadConfigValue()) & "")
+    Public Connection As OleDbConnection = New OleDbConnection(ReadConfigValue())
     Public StatusMessage As String = ""
     Public IsBusy As Boolean = False
     Public LastQuery As String = ""
