@@ -34,12 +34,12 @@ Public Class ConditionForm
     ''' This runs on every close, whichever button was used; Keywords is still Nothing if no add,
     ''' remove, clear or field pick happened.
     ''' </summary>
-    Private Sub Form1_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
+    Private Sub ConditionForm_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Closed
         '把查询条件保存到缓存中
         tl.Modify(gg.v.bfa, Keywords)
     End Sub
     '选择查询条件
-    Private Sub lbx_fields_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lb_fields.DoubleClick
+    Private Sub lb_fields_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lb_fields.DoubleClick
         lb_tj_tip.SelectedIndex = -1
         cbxValue.Visible = True
         Uc_date_select1.Visible = False
