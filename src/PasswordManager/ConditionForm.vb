@@ -75,11 +75,7 @@ Public Class ConditionForm
         End If
         ' Single quotes are doubled so the value stays inside its quoted SQL literal.
         ts = Replace(ts, "'", "''")
-        Dim str1, str2, str3 As String
-        Dim int1 As Integer
-        ' Tag must not be Nothing here; the designer sets it to "" and bt_add resets it to "".
-        str1 = lbxTj1.Tag.ToString.Trim
-        int1 = lbxTj1.Items.Count
+        Dim condition As String
         ' The cases must match the item texts of lb_tj_tip exactly; with no selection, Trim gives
         ' "" and the first case applies.
         Select Case Trim(tj)
@@ -87,38 +83,29 @@ Public Class ConditionForm
                 MsgBox("请选择一个筛选条件！", MsgBoxStyle.Exclamation, "提示")
                 Return False
             Case "等于"
-                str2 = zdm & "='" & ts & "'"
+                condition = zdm & "='" & ts & "'"
             Case "不等于"
-                str2 = zdm & "<>'" & ts & "' "
+                condition = zdm & "<>'" & ts & "' "
                 ' For this negative comparison an empty value is refused without a message.
                 If cbxValue.Text.Trim = "" Then Return False
             Case "开头是"
-                str2 = zdm & " like '" & ts & "%'"
+                condition = zdm & " like '" & ts & "%'"
             Case "开头不是"
-                str2 = zdm & " not like '" & ts & "%'"
+                condition = zdm & " not like '" & ts & "%'"
                 If cbxValue.Text.Trim = "" Then Return False
             Case "结尾是"
-                str2 = zdm & " like '%" & ts & "'"
+                condition = zdm & " like '%" & ts & "'"
             Case "结尾不是"
-                str2 = zdm & " not like '%" & ts & "'"
+                condition = zdm & " not like '%" & ts & "'"
             Case "包含"
-                str2 = zdm & " like '%" & ts & "%'"
+                condition = zdm & " like '%" & ts & "%'"
             Case "不包含"
-                str2 = zdm & " not like '%" & ts & "%'"
+                condition = zdm & " not like '%" & ts & "%'"
                 If cbxValue.Text.Trim = "" Then Return False
         End Select
 
-        If int1 = 0 Then
-            str3 = str2
-            lbxTj1.Tag = zdm
-
-        Else
-
-
-            str3 = str2
-            lbxTj1.Tag = zdm
-        End If
-        lbxTj1.Items.Add(str3)
+        lbxTj1.Tag = zdm
+        lbxTj1.Items.Add(condition)
         cbxValue.Text = ""
         Return True
     End Function
