@@ -120,7 +120,7 @@ Public Class FileCipher
         ' Uses the cryptographic generator, not System.Random, so the bytes can serve as key
         ' material.
         rng.GetBytes(bytes)
-        Return (bytes)
+        Return bytes
     End Function
 
     ''' <summary>
@@ -212,7 +212,7 @@ Public Class FileCipher
     ''' Shared initializers run before first use of the class, so rng exists before
     ''' GenerateRandomBytes runs even though it is declared below it.
     ''' </summary>
-    Private Shared rng As RandomNumberGenerator = (New RNGCryptoServiceProvider)
+    Private Shared rng As RandomNumberGenerator = New RNGCryptoServiceProvider
 
 #End Region
 
